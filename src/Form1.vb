@@ -133,9 +133,9 @@ Public Class Form1
         picResultWork.CreateGraphics.DrawString("R=(Rx²+Ry²)" & vbLf & _
                                                 "R=" & Math.Round(Math.Sqrt(HCompTot ^ 2 + VCompTot ^ 2), 2) & vbLf & _
                                                 "¤ = tan-1(y/x)" & vbLf & _
-                                                "¤ = " & Math.Round(Math.Atan(VCompTot / HCompTot), 2) & vbLf & _
+                                                "¤ = " & Math.Round(Math.Atan(VCompTot / HCompTot) * (180 / (4 * Math.Atan(1))), 2) & vbLf & _
                                                 "R = " & Math.Round(Math.Sqrt(HCompTot ^ 2 + VCompTot ^ 2), 2) & _
-                                                ", " & Math.Round(Math.Atan(VCompTot / HCompTot), 2) & "°", k, Brushes.Black, 5, 10)
+                                                ", " & Math.Round(Math.Atan(VCompTot / HCompTot) * (180 / (4 * Math.Atan(1))), 2) & "°", k, Brushes.Black, 5, 10)
 
     End Sub
 
@@ -172,8 +172,8 @@ Public Class Form1
 
             row = table.NewRow
             row(0) = Vector
-            row(1) = Vector & "x = " & Vector & "cos" & Math.Round(Ang, 2) & "°"
-            row(2) = Vector & "y = " & Vector & "sin" & Math.Round(Ang, 2) & "°"
+            row(1) = Vector & "x = " & Vector & "cos" & Math.Round(Ang * (180 / (4 * Math.Atan(1))), 2) & "°"
+            row(2) = Vector & "y = " & Vector & "sin" & Math.Round(Ang * (180 / (4 * Math.Atan(1))), 2) & "°"
             table.Rows.Add(row)
 
             row = table.NewRow
