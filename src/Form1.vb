@@ -104,6 +104,8 @@ Public Class Form1
         If (HCompTot > 0.00001 And VCompTot < 0) Then Ang = 360 - Ang ' 结果向量是东偏南向量
         If (HCompTot < -0.00001 And VCompTot > 0) Then Ang = 180 - Ang ' 结果向量是西偏北向量
         If (HCompTot < -0.00001 And VCompTot < 0) Then Ang += 180 ' 结果向量是西偏南向量
+        ' The angle from East (0 to 360), kept for the worked equations before the compass names reduce Ang.
+        Dim ResultAng As Double = Ang
 
         ' Angles within Tolerance (0.05°) of an axis snap to that compass name.
         If (Ang < Tolerance) Or (360 - Ang < Tolerance) Then Dir = "East"
@@ -130,12 +132,13 @@ Public Class Form1
 
         ' In-line Equations 详细的结果
         k = New Font("times new roman", 14, FontStyle.Regular, GraphicsUnit.Pixel)
+        picResultWork.CreateGraphics.Clear(picResultWork.BackColor)
         picResultWork.CreateGraphics.DrawString("R=(Rx²+Ry²)" & vbLf & _
                                                 "R=" & Math.Round(Math.Sqrt(HCompTot ^ 2 + VCompTot ^ 2), 2) & vbLf & _
                                                 "¤ = tan-1(y/x)" & vbLf & _
                                                 "¤ = " & Math.Round(Math.Atan(VCompTot / HCompTot) * (180 / (4 * Math.Atan(1))), 2) & vbLf & _
                                                 "R = " & Math.Round(Math.Sqrt(HCompTot ^ 2 + VCompTot ^ 2), 2) & _
-                                                ", " & Math.Round(Math.Atan(VCompTot / HCompTot) * (180 / (4 * Math.Atan(1))), 2) & "°", k, Brushes.Black, 5, 10)
+                                                ", " & Math.Round(ResultAng, 2) & "°", k, Brushes.Black, 5, 10)
 
     End Sub
 
@@ -225,13 +228,13 @@ Public Class Form1
 
     Private Sub txtMag_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMag.TextChanged
         ' 文本区域值发生改变事件
-        ' 当文本框中有值时，将会启用可用的按钮
-        btnAdd.Enabled = (txtMag.TextLength > 0 And txtAng.TextLength > 0)
+        ' 当文本框中都是数值时，将会启用可用的按钮
+        btnAdd.Enabled = (IsNumeric(txtMag.Text) And IsNumeric(txtAng.Text))
     End Sub
 
     Private Sub txtAng_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAng.TextChanged
         ' 文本区域值发生改变事件
-        ' 当文本框中有值时，将会启用可用的按钮
-        btnAdd.Enabled = (txtMag.TextLength > 0 And txtAng.TextLength > 0)
+        ' 当文本框中都是数值时，将会启用可用的按钮
+        btnAdd.Enabled = (IsNumeric(txtMag.Text) And IsNumeric(txtAng.Text))
     End Sub
 End Class

@@ -5,6 +5,7 @@ Public Class Form1Tests
 
     Public Sub New()
         form.Show()
+        Application.DoEvents() ' paints the window, so that what the form draws later stays on screen
     End Sub
 
     Private Function Find(Of T As Control)(name As String) As T
@@ -24,6 +25,8 @@ Public Class Form1Tests
         Assert.False(btnAdd.Enabled)
         Find(Of TextBox)("txtMag").Text = ""
         Find(Of TextBox)("txtAng").Text = "450"
+        Assert.False(btnAdd.Enabled)
+        Find(Of TextBox)("txtMag").Text = "two"
         Assert.False(btnAdd.Enabled)
 
         AddVector("2", "450")
@@ -55,16 +58,34 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub AddingTheVectorsInTheListFillsTheTable()
-        AddVector("3", "0")
+    Public Sub AddingTheVectorsInTheListFillsTheTableAndWritesTheEquations()
+        AddVector("3", "180")
+        Find(Of Button)("btnGet").PerformClick()
         AddVector("4", "90")
 
         Find(Of Button)("btnGet").PerformClick()
 
         Dim rows = CType(Find(Of DataGrid)("gridResult").DataSource, DataView).Table.Rows
         Assert.Equal(5, rows.Count)
-        Assert.Equal({"A", "Ax = Acos0°", "Ay = Asin0°"}, rows(0).ItemArray)
+        Assert.Equal({"A", "Ax = Acos180°", "Ay = Asin180°"}, rows(0).ItemArray)
         Assert.Equal({"B", "Bx = Bcos90°", "By = Bsin90°"}, rows(2).ItemArray)
-        Assert.Equal({"R", "Rx = 3", "Ry = 4"}, rows(4).ItemArray)
+        Assert.Equal({"R", "Rx = -3", "Ry = 4"}, rows(4).ItemArray)
+
+        ' The equations are only drawn, so the screen is matched with the expected text drawn into a bitmap.
+        Dim work = Find(Of PictureBox)("picResultWork")
+        Dim shown As New Bitmap(work.Width, work.Height), expected As New Bitmap(work.Width, work.Height)
+        Using g = Graphics.FromImage(shown)
+            g.CopyFromScreen(work.PointToScreen(Point.Empty), Point.Empty, work.Size)
+        End Using
+        Using g = Graphics.FromImage(expected)
+            g.Clear(work.BackColor)
+            g.DrawString("R=(Rx²+Ry²)" & vbLf & "R=5" & vbLf & "¤ = tan-1(y/x)" & vbLf & "¤ = -53.13" & vbLf & "R = 5, 126.87°",
+                        New Font("times new roman", 14, FontStyle.Regular, GraphicsUnit.Pixel), Brushes.Black, 5, 10)
+        End Using
+        For x = 0 To work.Width - 1
+            For y = 0 To work.Height - 1
+                Assert.Equal(expected.GetPixel(x, y), shown.GetPixel(x, y))
+            Next
+        Next
     End Sub
 End Class
