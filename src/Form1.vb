@@ -61,11 +61,10 @@ Public Class Form1
         ' Draw Vectors   绘制向量
         For i = 0 To lstVecs.Items.Count - 1
             With lstVecs.Items
-                Dim i1 As String = Split(.Item(i), ", ")(1)
                 ' The list item has the form "Mag, Ang°", as written in btnAdd_Click. 4 * Atan(1)
                 ' is pi, so dividing by 180/pi turns degrees into radians. For example, 90 becomes
                 ' about 1.5708.
-                Ang = CDbl(i1.Split("°"c)(0)) / (180 / (4 * Math.Atan(1)))
+                Ang = CDbl(Split(.Item(i), ", ")(1).Split("°"c)(0)) / (180 / (4 * Math.Atan(1)))
                 Amt = CDbl(Split(.Item(i), ", ")(0))
             End With
 
@@ -160,8 +159,7 @@ Public Class Form1
         ' 输出向量，并为其命名 A-Z
         For i = 0 To lstVecs.Items.Count - 1
             With lstVecs.Items
-                Dim i1 As String = Split(.Item(i), ", ")(1)
-                Ang = CDbl(i1.Split("°"c)(0)) / (180 / (4 * Math.Atan(1)))
+                Ang = CDbl(Split(.Item(i), ", ")(1).Split("°"c)(0)) / (180 / (4 * Math.Atan(1)))
                 Amt = CDbl(Split(.Item(i), ", ")(0))
             End With
 
