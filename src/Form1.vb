@@ -122,22 +122,22 @@ Public Class Form1
 
         Ang = Math.Abs(Math.Round(Ang, 2))
 
-        Dim k As New Font("courier new", 12, FontStyle.Regular, GraphicsUnit.Pixel)
+        Dim TextFont As New Font("courier new", 12, FontStyle.Regular, GraphicsUnit.Pixel)
         ' PrevY * 2 is the picture height, so the text sits 20 pixels above the bottom edge.
-        picResult.CreateGraphics.DrawString(Math.Round(Amt, 2) & ", " & Ang & Dir, k, Brushes.Black, 20, PrevY * 2 - 20)
+        picResult.CreateGraphics.DrawString(Math.Round(Amt, 2) & ", " & Ang & Dir, TextFont, Brushes.Black, 20, PrevY * 2 - 20)
 
         ' Display Text Results
         gridResult.DataSource = CreateDataSource(HCompTot, VCompTot)
 
         ' In-line Equations 详细的结果
-        k = New Font("times new roman", 14, FontStyle.Regular, GraphicsUnit.Pixel)
+        TextFont = New Font("times new roman", 14, FontStyle.Regular, GraphicsUnit.Pixel)
         picResultWork.CreateGraphics.Clear(picResultWork.BackColor)
         picResultWork.CreateGraphics.DrawString("R=(Rx²+Ry²)" & vbLf & _
                                                 "R=" & Math.Round(Math.Sqrt(HCompTot ^ 2 + VCompTot ^ 2), 2) & vbLf & _
                                                 "¤ = tan-1(y/x)" & vbLf & _
                                                 "¤ = " & Math.Round(Math.Atan(VCompTot / HCompTot) * (180 / (4 * Math.Atan(1))), 2) & vbLf & _
                                                 "R = " & Math.Round(Math.Sqrt(HCompTot ^ 2 + VCompTot ^ 2), 2) & _
-                                                ", " & Math.Round(ResultAng, 2) & "°", k, Brushes.Black, 5, 10)
+                                                ", " & Math.Round(ResultAng, 2) & "°", TextFont, Brushes.Black, 5, 10)
 
     End Sub
 
