@@ -47,7 +47,7 @@ Public Class Form1
         Dim Ang As Double
         Dim Dir As String
         Dim Tolerance As Double = 0.05
-        Dim PainterGrid As New System.Drawing.Pen(Color.Black)
+        Dim PainterVector As New System.Drawing.Pen(Color.Black)
 
         ' 绘图坐标系的零点位置
         Dim PrevX As Integer = picResult.Width / 2
@@ -76,12 +76,12 @@ Public Class Form1
             ' angles point up.
             NewY = PrevY - Amt * Math.Sin(Ang)
 
-            picResult.CreateGraphics.DrawLine(PainterGrid, PrevX, PrevY, CInt(NewX), CInt(NewY))
+            picResult.CreateGraphics.DrawLine(PainterVector, PrevX, PrevY, CInt(NewX), CInt(NewY))
         Next
         ' Draw Resulting Vector 绘制结果向量
-        PainterGrid.Color = Color.Blue
+        PainterVector.Color = Color.Blue
         ' The resultant runs from the origin to the summed components.
-        picResult.CreateGraphics.DrawLine(PainterGrid, PrevX, PrevY, CInt(PrevX + HCompTot), CInt(PrevY - VCompTot))
+        picResult.CreateGraphics.DrawLine(PainterVector, PrevX, PrevY, CInt(PrevX + HCompTot), CInt(PrevY - VCompTot))
 
         ' Calculate result's measure   计算结果向量的大小值
         Amt = Math.Sqrt(HCompTot ^ 2 + VCompTot ^ 2)
